@@ -114,7 +114,7 @@ Partial Class forma
         Me.datado.Font = New System.Drawing.Font("Tahoma", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
         Me.datado.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.datado.Location = New System.Drawing.Point(47, 231)
-        Me.datado.MaxDate = New Date(2024, 12, 31, 0, 0, 0, 0)
+        Me.datado.MaxDate = New Date(2050, 12, 31, 0, 0, 0, 0)
         Me.datado.MinDate = New Date(2010, 1, 1, 0, 0, 0, 0)
         Me.datado.Name = "datado"
         Me.datado.Size = New System.Drawing.Size(120, 26)
@@ -134,7 +134,7 @@ Partial Class forma
         Me.dataot.Font = New System.Drawing.Font("Tahoma", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
         Me.dataot.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.dataot.Location = New System.Drawing.Point(47, 179)
-        Me.dataot.MaxDate = New Date(2024, 12, 31, 0, 0, 0, 0)
+        Me.dataot.MaxDate = New Date(2050, 12, 31, 0, 0, 0, 0)
         Me.dataot.MinDate = New Date(2010, 1, 1, 0, 0, 0, 0)
         Me.dataot.Name = "dataot"
         Me.dataot.Size = New System.Drawing.Size(120, 26)
@@ -156,7 +156,7 @@ Partial Class forma
         '
         Me.god.Font = New System.Drawing.Font("Tahoma", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
         Me.god.Location = New System.Drawing.Point(47, 115)
-        Me.god.Maximum = New Decimal(New Integer() {2024, 0, 0, 0})
+        Me.god.Maximum = New Decimal(New Integer() {2050, 0, 0, 0})
         Me.god.Minimum = New Decimal(New Integer() {2000, 0, 0, 0})
         Me.god.Name = "god"
         Me.god.Size = New System.Drawing.Size(120, 26)
