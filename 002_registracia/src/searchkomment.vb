@@ -68,7 +68,7 @@ Public Class searchkomment
         End Try
         ' Returns at once; the connection opened above stays open for the worker and is closed in
         ' bw_RunWorkerCompleted.
-        bw.RunWorkerAsync()
+        bw.RunWorkerAsync(forma.god.Value)
 
         If lvwComments.SelectedItems.Count = 0 And lvwComments.Items.Count > 1 Then lvwComments.Items(0).Selected = True
         Me.Cursor = Cursors.Default
@@ -112,6 +112,8 @@ Public Class searchkomment
     End Sub
 
     Private Sub bw_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bw.DoWork
+        ' The year comes from the UI thread: forma named on this thread would be a new default instance.
+        Dim god As Decimal = e.Argument
         mesyaz = 1
         Do
             If bw.CancellationPending = False Then
@@ -120,11 +122,11 @@ Public Class searchkomment
                 ' December's upper bound rolls into the next year, e.g. 2023 gives #12/1/2023# to
                 ' #1/1/2024#.
                 If mesyaz = 12 Then
-                    Comm2.CommandText = "Select * from fio where дата>=#12/1/" + forma.god.Value.ToString + "# and дата<#1/1/" + (forma.god.Value + 1).ToString + "#"
+                    Comm2.CommandText = "Select * from fio where дата>=#12/1/" + god.ToString + "# and дата<#1/1/" + (god + 1).ToString + "#"
                 Else
                     ' Jet date literals are month/day/year, so month 3 of 2023 gives #3/1/2023# up
                     ' to, but not including, #4/1/2023#.
-                    Comm2.CommandText = "Select * from fio where дата>=#" + mesyaz.ToString + "/1/" + forma.god.Value.ToString + "# and дата<#" + (mesyaz + 1).ToString + "/1/" + forma.god.Value.ToString + "#"
+                    Comm2.CommandText = "Select * from fio where дата>=#" + mesyaz.ToString + "/1/" + god.ToString + "# and дата<#" + (mesyaz + 1).ToString + "/1/" + god.ToString + "#"
                 End If
 
                 der = Comm2.ExecuteReader
