@@ -14,7 +14,8 @@ Public Class shinfo
     End Sub
 
     Private Sub shinfo_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus
-        Close()
+        ' Closing disposes the box, which takes its focus away again: close only once.
+        If Not Disposing Then Close()
     End Sub
 
     Private Sub shinfo_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseClick
