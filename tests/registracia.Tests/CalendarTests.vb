@@ -456,4 +456,23 @@ Public Class CalendarTests
                    End Try
                End Sub)
     End Sub
+
+    ' G13: where no desktop runs, xdg-open hands the address to the program named by $BROWSER.
+    <Fact>
+    Public Sub OpensTheVendorsSiteAndGoesOn()
+        Ui.Run(Sub(ui)
+                   Dim folder As String = Ui.NewFolder()
+                   Dim received As String = IO.Path.Combine(folder, "address")
+                   IO.File.WriteAllText(IO.Path.Combine(folder, "browser"), "echo ""$1"" > " & received & vbLf)
+                   Environment.SetEnvironmentVariable("BROWSER", "sh " & IO.Path.Combine(folder, "browser"))
+                   Try
+                       Dim f As forma = Open("")
+                       GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.lblLink, {New LinkLabelLinkClickedEventArgs(f.lblLink.Links(0))})
+                       Ui.WaitFor(Function() IO.File.Exists(received) AndAlso IO.File.ReadAllText(received) <> "")
+                       Assert.Equal("http://www.vendor.example", IO.File.ReadAllText(received).Trim)
+                   Finally
+                       Environment.SetEnvironmentVariable("BROWSER", Nothing)
+                   End Try
+               End Sub)
+    End Sub
 End Class
