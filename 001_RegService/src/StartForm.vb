@@ -57,6 +57,7 @@ Public Class StartForm
             Button2.Enabled = True
             Button3.Enabled = True
             Me.Cursor = Cursors.Default
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Создание файла невозможно")
             Exit Sub
         End Try
         bgWorker1.RunWorkerAsync(1)
@@ -132,6 +133,10 @@ Public Class StartForm
                         con.Close()
                         con.Dispose()
                         MsgBox("Неверный пароль!", MsgBoxStyle.Exclamation, "Ошибка авторизации") : Exit Sub
+                    Else
+                        con.Close()
+                        con.Dispose()
+                        MsgBox("Ошибка при подключении к базе данных.", , "Не подключились к базе данных") : Exit Sub
                     End If
                 Catch exc As Exception
                     con.Close()
@@ -311,7 +316,7 @@ Public Class StartForm
                     con.Open()
                 End If
             Catch ex As Exception
-                MsgBox(Err.Description)
+                MsgBox(Err.Description) : Exit Sub
             End Try
             Dim commnd As New OleDb.OleDbCommand
             commnd.Connection = con
