@@ -107,9 +107,8 @@ Public Class nastroi
         If otv = MsgBoxResult.Cancel Then Exit Sub
         Try
             ' List index i is grid column i + 1, because column 0 never appears in the list; the
-            ' list must keep the grid's column order. The grid column is removed before the tables
-            ' are altered, and a failure is swallowed, leaving the list item in place.
-            forma.DataGridView1.Columns.RemoveAt(ListColumns.SelectedIndex + 1)
+            ' list must keep the grid's column order. The grid column and the list item are removed
+            ' only once both tables have dropped the column, so a failure leaves them together.
             If forma.myConnection.State <> ConnectionState.Open Then
                 forma.myConnection.Open()
             End If
@@ -120,8 +119,10 @@ Public Class nastroi
             myCommand.ExecuteNonQuery()
             myCommand.CommandText = "alter table fio drop column `" & ListColumns.SelectedItem.ToString & "`"
             myCommand.ExecuteNonQuery()
+            forma.DataGridView1.Columns.RemoveAt(ListColumns.SelectedIndex + 1)
             ListColumns.Items.Remove(ListColumns.SelectedItem)
         Catch
+            MsgBox("Колонка не была удалена", MsgBoxStyle.Information, "Внимание!")
         End Try
         If forma.myConnection.State <> ConnectionState.Closed Then forma.myConnection.Close()
     End Sub
@@ -167,6 +168,7 @@ Public Class nastroi
             myCommand.Parameters.AddWithValue("@статус", txtsost1.Text.ToString)
             myCommand.ExecuteNonQuery()
         Catch
+            MsgBox("Название состояния не было сохранено", MsgBoxStyle.Information, "Внимание!")
         End Try
         If forma.myConnection.State <> ConnectionState.Closed Then forma.myConnection.Close()
         forma.zagruzsost()
@@ -188,6 +190,7 @@ Public Class nastroi
             myCommand.Parameters.AddWithValue("@статус", txtsost2.Text.ToString)
             myCommand.ExecuteNonQuery()
         Catch
+            MsgBox("Название состояния не было сохранено", MsgBoxStyle.Information, "Внимание!")
         End Try
         If forma.myConnection.State <> ConnectionState.Closed Then forma.myConnection.Close()
         forma.zagruzsost()
@@ -209,6 +212,7 @@ Public Class nastroi
             myCommand.Parameters.AddWithValue("@статус", txtsost3.Text.ToString)
             myCommand.ExecuteNonQuery()
         Catch
+            MsgBox("Название состояния не было сохранено", MsgBoxStyle.Information, "Внимание!")
         End Try
         If forma.myConnection.State <> ConnectionState.Closed Then forma.myConnection.Close()
         forma.zagruzsost()
@@ -228,6 +232,7 @@ Public Class nastroi
             myCommand.Parameters.AddWithValue("@статус", txtsost4.Text.ToString)
             myCommand.ExecuteNonQuery()
         Catch
+            MsgBox("Название состояния не было сохранено", MsgBoxStyle.Information, "Внимание!")
         End Try
         If forma.myConnection.State <> ConnectionState.Closed Then forma.myConnection.Close()
         forma.zagruzsost()

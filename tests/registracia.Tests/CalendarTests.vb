@@ -383,6 +383,21 @@ Public Class CalendarTests
                    Assert.Equal({"номер 2"}, Names(f.nomer.Items))
                    Assert.Equal({"дата", "номер 2"}, Ui.Values(path, "SELECT name FROM pragma_table_info('data')"))
                    Assert.Equal({"дата", "номер 2"}, Ui.Values(path, "SELECT name FROM pragma_table_info('fio')"))
+
+                   SetPassword(ui, path, "abc")
+                   Dim columns As String() = Nothing
+                   ui.Reply(Sub(d)
+                                Dim n As nastroi = CType(d, nastroi)
+                                n.ListColumns.SelectedIndex = 0
+                                n.btnDel.PerformClick()
+                                listed = Names(n.ListColumns.Items)
+                                columns = f.DataGridView1.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Name).ToArray
+                                n.Close()
+                            End Sub, Ui.Ok, Ui.Ok)
+                   f.НастройкаToolStripMenuItem4.PerformClick()
+                   Assert.Equal({"Настройка параметров", "ВНИМАНИЕ!!!", "Внимание!"}, ui.Seen.Take(3))
+                   Assert.Equal({"номер 2"}, listed)
+                   Assert.Equal({"дата", "номер 2"}, columns)
                End Sub)
     End Sub
 
