@@ -68,9 +68,8 @@ Public Class searchkomment
         End Try
         ' Returns at once; the connection opened above stays open for the worker and is closed in
         ' bw_RunWorkerCompleted.
-        bw.RunWorkerAsync(forma.god.Value)
+        bw.RunWorkerAsync(New Object() {forma.god.Value, TextBox1.Text.Trim})
 
-        If lvwComments.SelectedItems.Count = 0 And lvwComments.Items.Count > 1 Then lvwComments.Items(0).Selected = True
         Me.Cursor = Cursors.Default
     End Sub
 
@@ -112,8 +111,10 @@ Public Class searchkomment
     End Sub
 
     Private Sub bw_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bw.DoWork
-        ' The year comes from the UI thread: forma named on this thread would be a new default instance.
-        Dim god As Decimal = e.Argument
+        ' The year and the search text come from the UI thread: forma named on this thread would be a
+        ' new default instance, and TextBox1 belongs to the UI thread.
+        Dim god As Decimal = e.Argument(0)
+        Dim iskomoe As String = e.Argument(1)
         mesyaz = 1
         Do
             If bw.CancellationPending = False Then
@@ -141,7 +142,7 @@ Public Class searchkomment
                         For i = 1 To h - 1
                             ' With an empty search text, InStr returns 1 for every non-empty
                             ' field, so every filled cell is listed.
-                            If InStr(der.Item(i).ToString.Trim, TextBox1.Text.Trim) > 0 Then
+                            If InStr(der.Item(i).ToString.Trim, iskomoe) > 0 Then
                                 tt1 = Mid(der.Item(0).ToString, 1, 10)
                                 tt2 = der.GetName(i).ToString
                                 tt3 = der.Item(i).ToString
@@ -172,6 +173,8 @@ Public Class searchkomment
     Private Sub bw_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bw.RunWorkerCompleted
         btnFind.Enabled = True
         If myConn.State <> ConnectionState.Closed Then myConn.Close()
+        If e.Error IsNot Nothing Then MsgBox("Ошибка при поиске в комментариях", MsgBoxStyle.Exclamation, "Поиск не завершен")
+        If lvwComments.SelectedItems.Count = 0 And lvwComments.Items.Count > 0 Then lvwComments.Items(0).Selected = True
     End Sub
 
 

@@ -358,6 +358,16 @@ Public Class CalendarTests
                             End Sub)
                    f.НастройкаToolStripMenuItem3.PerformClick()
                    Assert.Equal({"02.01." & Now.Year & "|номер 1|Ivanov", "05.03." & Now.Year & "|номер 1|Ivanova"}, found)
+
+                   Ui.Query(path, "DROP TABLE fio")
+                   ui.Reply(Sub(d)
+                                Dim s As searchkomment = CType(d, searchkomment)
+                                s.btnFind.PerformClick()
+                                Ui.WaitFor(Function() s.btnFind.Enabled)
+                                s.Close()
+                            End Sub, Ui.Ok)
+                   f.НастройкаToolStripMenuItem3.PerformClick()
+                   Assert.Equal("Поиск не завершен", ui.Seen.Last)
                End Sub)
     End Sub
 
