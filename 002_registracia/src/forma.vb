@@ -359,7 +359,8 @@ Public Class forma
     End Sub
 
     Private Sub forma_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
-        If e.KeyCode = Keys.F5 Then
+        ' Like btnupdate, F5 waits for the Excel export, which reads ds and tblnam.
+        If e.KeyCode = Keys.F5 And Not Me.BackgroundWorker1.IsBusy Then
             obnovit()
             Exit Sub
         End If
@@ -378,8 +379,8 @@ Public Class forma
 
         Me.DataGridView1.ShowCellToolTips = False
         Me.tekmes.SelectedIndex = DateAndTime.Now.Month - 1
-        dataot.CustomFormat = "dd/mm/yyyy"
-        datado.CustomFormat = "dd/mm/yyyy"
+        dataot.CustomFormat = "dd/MM/yyyy"
+        datado.CustomFormat = "dd/MM/yyyy"
         Me.dataot.Value = DateAndTime.Now.Date
 
         'применение настроек шрифта
@@ -922,7 +923,7 @@ Public Class forma
     Private Sub НастройкаToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles НастройкаToolStripMenuItem1.Click
         If Me.DataGridView1.DataSource Is Nothing Then Exit Sub
 
-        Dim wr As StreamWriter
+        Dim wr As StreamWriter = Nothing
         Dim path As String = ""
         Me.FolderOtkr.SelectedPath = ""
         Me.FolderOtkr.Description = "Выбираем папку в которой будет создан файл html"
@@ -1040,6 +1041,7 @@ Public Class forma
             wr.WriteLine("</body>")
             wr.WriteLine("</html>")
         Catch ex As Exception
+            If wr IsNot Nothing Then wr.Close()
             MsgBox("Ошибка записи в файл")
             Exit Sub
         End Try
@@ -1153,6 +1155,7 @@ Public Class forma
     ''' not held by leftover references.
     ''' </summary>
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        If e.Error IsNot Nothing Then MsgBox("Ошибка при экспорте в Excel: " & e.Error.Message, MsgBoxStyle.Exclamation, "Экспорт невозможен")
         Try
 
             System.Runtime.InteropServices.Marshal.ReleaseComObject(Me.sheet)

@@ -274,6 +274,8 @@ Public Class CalendarTests
                        Ui.WithDll("Microsoft.Office.Interop.Excel.dll", Sub()
                                                                            f.НастройкаToolStripMenuItem.PerformClick()
                                                                            Assert.False(f.tekmes.Enabled)
+                                                                           Mark(path, Day(3), "3", "")
+                                                                           Press(f, Keys.F5)
                                                                            Ui.WaitFor(Function() f.tekmes.Enabled)
                                                                        End Sub)
                    Finally
@@ -285,6 +287,7 @@ Public Class CalendarTests
                    Assert.Contains("B2" & vbTab & "value=номер 1", lines)
                    Assert.Contains("A3" & vbTab & "value=" & Shown(Day(1)) & vbTab & "fill=" & rgb(f.a1), lines)
                    Assert.Contains("B4" & vbTab & "value=" & vbTab & "fill=" & rgb(f.a2) & vbTab & "comment=""Ivanov""", lines)
+                   Assert.Equal("", Column(f, 1)(2))
                    Assert.Equal(0, f.ProgressBar1.Value)
                End Sub)
     End Sub
