@@ -294,6 +294,11 @@ Public Class summa
                 Case 2
                     bmp.Save(SvFlDialog.FileName, System.Drawing.Imaging.ImageFormat.Bmp)
             End Select
+            gr.Dispose()
+            bsh.Dispose()
+            fnt.Dispose()
+            bmp.Dispose()
+            Gpic.Dispose()
         Catch ex As Exception
             MsgBox("В процессе сохранения произошла ошибка", vbCritical + vbOKOnly, "Операция закончилась неудачей")
         End Try
@@ -336,6 +341,8 @@ Public Class summa
                 hhh = 240 - (240 * gra3(i - 1) \ (maxhght))
             Next
         End If
+        gra.Dispose()
+        If grafik.Image IsNot Nothing Then grafik.Image.Dispose()
         grafik.Image = Bimap
         maxlbl.Text = maxhght.ToString
         pen1.Dispose()
