@@ -50,11 +50,11 @@ Partial Class forma
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.МенюToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ВыбратьФайлToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ЭкспортВExcelToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ЭкспортВHTMLToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ГрафикЗаГодToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ПоискВКомментарияхToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.НастройкаToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.НастройкаToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.НастройкаToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.НастройкаToolStripMenuItem3 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.НастройкаToolStripMenuItem4 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ProgressBar1 = New System.Windows.Forms.ProgressBar()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.FolderOtkr = New System.Windows.Forms.FolderBrowserDialog()
@@ -342,7 +342,7 @@ Partial Class forma
         '
         'МенюToolStripMenuItem
         '
-        Me.МенюToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ВыбратьФайлToolStripMenuItem, Me.НастройкаToolStripMenuItem, Me.НастройкаToolStripMenuItem1, Me.НастройкаToolStripMenuItem2, Me.НастройкаToolStripMenuItem3, Me.НастройкаToolStripMenuItem4})
+        Me.МенюToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ВыбратьФайлToolStripMenuItem, Me.ЭкспортВExcelToolStripMenuItem, Me.ЭкспортВHTMLToolStripMenuItem, Me.ГрафикЗаГодToolStripMenuItem, Me.ПоискВКомментарияхToolStripMenuItem, Me.НастройкаToolStripMenuItem})
         Me.МенюToolStripMenuItem.Name = "МенюToolStripMenuItem"
         Me.МенюToolStripMenuItem.Size = New System.Drawing.Size(53, 20)
         Me.МенюToolStripMenuItem.Text = "Меню"
@@ -353,35 +353,35 @@ Partial Class forma
         Me.ВыбратьФайлToolStripMenuItem.Size = New System.Drawing.Size(199, 22)
         Me.ВыбратьФайлToolStripMenuItem.Text = "выбрать файл"
         '
+        'ЭкспортВExcelToolStripMenuItem
+        '
+        Me.ЭкспортВExcelToolStripMenuItem.Name = "ЭкспортВExcelToolStripMenuItem"
+        Me.ЭкспортВExcelToolStripMenuItem.Size = New System.Drawing.Size(199, 22)
+        Me.ЭкспортВExcelToolStripMenuItem.Text = "экспорт в Excel"
+        '
+        'ЭкспортВHTMLToolStripMenuItem
+        '
+        Me.ЭкспортВHTMLToolStripMenuItem.Name = "ЭкспортВHTMLToolStripMenuItem"
+        Me.ЭкспортВHTMLToolStripMenuItem.Size = New System.Drawing.Size(199, 22)
+        Me.ЭкспортВHTMLToolStripMenuItem.Text = "экспорт в HTML"
+        '
+        'ГрафикЗаГодToolStripMenuItem
+        '
+        Me.ГрафикЗаГодToolStripMenuItem.Name = "ГрафикЗаГодToolStripMenuItem"
+        Me.ГрафикЗаГодToolStripMenuItem.Size = New System.Drawing.Size(199, 22)
+        Me.ГрафикЗаГодToolStripMenuItem.Text = "график за год"
+        '
+        'ПоискВКомментарияхToolStripMenuItem
+        '
+        Me.ПоискВКомментарияхToolStripMenuItem.Name = "ПоискВКомментарияхToolStripMenuItem"
+        Me.ПоискВКомментарияхToolStripMenuItem.Size = New System.Drawing.Size(199, 22)
+        Me.ПоискВКомментарияхToolStripMenuItem.Text = "поиск в комментариях"
+        '
         'НастройкаToolStripMenuItem
         '
         Me.НастройкаToolStripMenuItem.Name = "НастройкаToolStripMenuItem"
         Me.НастройкаToolStripMenuItem.Size = New System.Drawing.Size(199, 22)
-        Me.НастройкаToolStripMenuItem.Text = "экспорт в Excel"
-        '
-        'НастройкаToolStripMenuItem1
-        '
-        Me.НастройкаToolStripMenuItem1.Name = "НастройкаToolStripMenuItem1"
-        Me.НастройкаToolStripMenuItem1.Size = New System.Drawing.Size(199, 22)
-        Me.НастройкаToolStripMenuItem1.Text = "экспорт в HTML"
-        '
-        'НастройкаToolStripMenuItem2
-        '
-        Me.НастройкаToolStripMenuItem2.Name = "НастройкаToolStripMenuItem2"
-        Me.НастройкаToolStripMenuItem2.Size = New System.Drawing.Size(199, 22)
-        Me.НастройкаToolStripMenuItem2.Text = "график за год"
-        '
-        'НастройкаToolStripMenuItem3
-        '
-        Me.НастройкаToolStripMenuItem3.Name = "НастройкаToolStripMenuItem3"
-        Me.НастройкаToolStripMenuItem3.Size = New System.Drawing.Size(199, 22)
-        Me.НастройкаToolStripMenuItem3.Text = "поиск в комментариях"
-        '
-        'НастройкаToolStripMenuItem4
-        '
-        Me.НастройкаToolStripMenuItem4.Name = "НастройкаToolStripMenuItem4"
-        Me.НастройкаToolStripMenuItem4.Size = New System.Drawing.Size(199, 22)
-        Me.НастройкаToolStripMenuItem4.Text = "настройка"
+        Me.НастройкаToolStripMenuItem.Text = "настройка"
         '
         'ProgressBar1
         '
@@ -449,14 +449,14 @@ Partial Class forma
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents МенюToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ВыбратьФайлToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents НастройкаToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ЭкспортВExcelToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents opfile As System.Windows.Forms.OpenFileDialog
-    Friend WithEvents НастройкаToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ЭкспортВHTMLToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents btnupdate As System.Windows.Forms.Button
-    Friend WithEvents НастройкаToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ГрафикЗаГодToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FolderOtkr As System.Windows.Forms.FolderBrowserDialog
-    Friend WithEvents НастройкаToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents НастройкаToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ПоискВКомментарияхToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents НастройкаToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
     Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
     Friend WithEvents lblLink As System.Windows.Forms.LinkLabel

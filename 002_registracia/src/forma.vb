@@ -877,7 +877,7 @@ Public Class forma
 
         End If
     End Sub
-    Private Sub НастройкаToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles НастройкаToolStripMenuItem.Click
+    Private Sub ЭкспортВExcelToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ЭкспортВExcelToolStripMenuItem.Click
 
         ' The export needs the interop assembly next to the program. Without it the worker is
         ' never started.
@@ -920,7 +920,7 @@ Public Class forma
     ''' any existing file. Cell colours follow the same mapping as the grid, and the comments go
     ''' into title attributes.
     ''' </summary>
-    Private Sub НастройкаToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles НастройкаToolStripMenuItem1.Click
+    Private Sub ЭкспортВHTMLToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ЭкспортВHTMLToolStripMenuItem.Click
         If Me.DataGridView1.DataSource Is Nothing Then Exit Sub
 
         Dim wr As StreamWriter = Nothing
@@ -1048,12 +1048,12 @@ Public Class forma
         wr.Close()
     End Sub
 
-    Private Sub НастройкаToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles НастройкаToolStripMenuItem2.Click
+    Private Sub ГрафикЗаГодToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ГрафикЗаГодToolStripMenuItem.Click
         If Me.DataGridView1.DataSource Is Nothing Then Exit Sub
         summa.ShowDialog()
     End Sub
 
-    Private Sub НастройкаToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles НастройкаToolStripMenuItem4.Click
+    Private Sub НастройкаToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles НастройкаToolStripMenuItem.Click
         If Me.BackgroundWorker1.IsBusy = True Then
             MsgBox("Дождитесь окончания экспорта в Excel", MsgBoxStyle.OkOnly, "На данный момент функция недоступна")
             Exit Sub
@@ -1062,7 +1062,7 @@ Public Class forma
         nastroi.ShowDialog()
     End Sub
 
-    Private Sub НастройкаToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles НастройкаToolStripMenuItem3.Click
+    Private Sub ПоискВКомментарияхToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ПоискВКомментарияхToolStripMenuItem.Click
         If Me.DataGridView1.DataSource Is Nothing Then Exit Sub
 
         searchkomment.ShowDialog()

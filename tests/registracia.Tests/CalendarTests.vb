@@ -272,7 +272,7 @@ Public Class CalendarTests
                    Console.SetOut(output)
                    Try
                        Ui.WithDll("Microsoft.Office.Interop.Excel.dll", Sub()
-                                                                           f.НастройкаToolStripMenuItem.PerformClick()
+                                                                           f.ЭкспортВExcelToolStripMenuItem.PerformClick()
                                                                            Assert.False(f.tekmes.Enabled)
                                                                            Mark(path, Day(3), "3", "")
                                                                            Press(f, Keys.F5)
@@ -304,7 +304,7 @@ Public Class CalendarTests
                                 f.FolderOtkr.SelectedPath = folder
                                 Ui.Ok(d)
                             End Sub)
-                   f.НастройкаToolStripMenuItem1.PerformClick()
+                   f.ЭкспортВHTMLToolStripMenuItem.PerformClick()
                    Dim html As String = IO.File.ReadAllText(IO.Path.Combine(folder, f.tekmes.Text & " " & Now.Year & ".html"))
                    Assert.Contains("<p>" & Shown(Day(2)) & "</p>", html)
                    Assert.Contains("<td bgcolor=rgb(" & f.a2.R & "," & f.a2.G & "," & f.a2.B & ") title=""Ivanov"">", html)
@@ -334,7 +334,7 @@ Public Class CalendarTests
                                 s.Button1.PerformClick()
                                 s.Close()
                             End Sub, Ui.File(jpg))
-                   f.НастройкаToolStripMenuItem2.PerformClick()
+                   f.ГрафикЗаГодToolStripMenuItem.PerformClick()
                    Assert.Equal({"3", "1", "2", "3"}, sums)
                    Assert.False(ticked)
                    Assert.Equal({CByte(&HFF), CByte(&HD8)}, IO.File.ReadAllBytes(jpg).Take(2))
@@ -359,7 +359,7 @@ Public Class CalendarTests
                                 found = s.lvwComments.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(1).Text & "|" & i.SubItems(2).Text).ToArray
                                 s.Close()
                             End Sub)
-                   f.НастройкаToolStripMenuItem3.PerformClick()
+                   f.ПоискВКомментарияхToolStripMenuItem.PerformClick()
                    Assert.Equal({"02.01." & Now.Year & "|номер 1|Ivanov", "05.03." & Now.Year & "|номер 1|Ivanova"}, found)
 
                    Ui.Query(path, "DROP TABLE fio")
@@ -369,7 +369,7 @@ Public Class CalendarTests
                                 Ui.WaitFor(Function() s.btnFind.Enabled)
                                 s.Close()
                             End Sub, Ui.Ok)
-                   f.НастройкаToolStripMenuItem3.PerformClick()
+                   f.ПоискВКомментарияхToolStripMenuItem.PerformClick()
                    Assert.Equal("Поиск не завершен", ui.Seen.Last)
                End Sub)
     End Sub
@@ -390,7 +390,7 @@ Public Class CalendarTests
                                 listed = Names(n.ListColumns.Items)
                                 n.Close()
                             End Sub, Ui.Type("номер 2"), Ui.Type("a`b"), Ui.Ok, Ui.Ok)
-                   f.НастройкаToolStripMenuItem4.PerformClick()
+                   f.НастройкаToolStripMenuItem.PerformClick()
                    Assert.Equal({"Настройка параметров", "Добавление новой колонки", "Добавление новой колонки", "Внимание!", "ВНИМАНИЕ!!!"}, ui.Seen)
                    Assert.Equal({"номер 2"}, listed)
                    Assert.Equal({"номер 2"}, Names(f.nomer.Items))
@@ -407,7 +407,7 @@ Public Class CalendarTests
                                 columns = f.DataGridView1.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Name).ToArray
                                 n.Close()
                             End Sub, Ui.Ok, Ui.Ok)
-                   f.НастройкаToolStripMenuItem4.PerformClick()
+                   f.НастройкаToolStripMenuItem.PerformClick()
                    Assert.Equal({"Настройка параметров", "ВНИМАНИЕ!!!", "Внимание!"}, ui.Seen.Take(3))
                    Assert.Equal({"номер 2"}, listed)
                    Assert.Equal({"дата", "номер 2"}, columns)
@@ -428,7 +428,7 @@ Public Class CalendarTests
                                 n.btnsost1.PerformClick()
                                 n.Close()
                             End Sub, Ui.Ok)
-                   f.НастройкаToolStripMenuItem4.PerformClick()
+                   f.НастройкаToolStripMenuItem.PerformClick()
                    Assert.Equal("Внимание", ui.Seen.Last)
                    Assert.Equal({"свободно", "резерв", "занято", "оплачено"}, Names(f.sost.Items))
                    Assert.Equal({"свободно", "резерв", "занято", "оплачено"}, Ui.Values(path, "SELECT статус FROM status ORDER BY код"))
@@ -472,7 +472,7 @@ Public Class CalendarTests
                                              Forms.nastroi.ColorDialog1.Color = chosen
                                              Ui.Ok(d)
                                          End Sub)
-                       f.НастройкаToolStripMenuItem4.PerformClick()
+                       f.НастройкаToolStripMenuItem.PerformClick()
                        Assert.Equal({30, 30, 60, 60}, {Settings.strokaHeight, f.DataGridView1.RowTemplate.Height, Settings.stolbezWidth, f.DataGridView1.Columns(1).Width})
                        Assert.Equal({chosen, chosen}, {Settings.zwet01, f.a2})
                        Settings.Save()
