@@ -130,20 +130,20 @@ Public Class nastroi
     ''' Labels 2 to 4 share this handler and pick their slot by sender name. Label 1 has its own
     ''' handler because it also repaints the grid background.
     ''' </summary>
-    Private Sub lblzwet1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblzwet2.Click, lblzwet3.Click, lblzwet4.Click
-        Dim rangeshrift As String
+    Private Sub lblzwet2to4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblzwet2.Click, lblzwet3.Click, lblzwet4.Click
+        Dim senderName As String
         If ColorDialog1.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
-        rangeshrift = CType(sender, Label).Name
+        senderName = CType(sender, Label).Name
 
-        If rangeshrift = lblzwet2.Name Then
+        If senderName = lblzwet2.Name Then
             forma.a2 = ColorDialog1.Color
             lblzwet2.BackColor = ColorDialog1.Color
 
-        ElseIf rangeshrift = lblzwet3.Name Then
+        ElseIf senderName = lblzwet3.Name Then
             forma.a3 = ColorDialog1.Color
             lblzwet3.BackColor = ColorDialog1.Color
 
-        ElseIf rangeshrift = lblzwet4.Name Then
+        ElseIf senderName = lblzwet4.Name Then
             forma.a4 = ColorDialog1.Color
             lblzwet4.BackColor = ColorDialog1.Color
         End If
@@ -238,7 +238,7 @@ Public Class nastroi
         forma.zagruzsost()
     End Sub
 
-    Private Sub lblzwet1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblzwet1.Click
+    Private Sub lblzwet1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblzwet1.Click
         If ColorDialog1.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
         forma.DataGridView1.DefaultCellStyle.BackColor = ColorDialog1.Color
         forma.a1 = ColorDialog1.Color
