@@ -28,7 +28,7 @@ Public Class forma
     'про экселе
     Dim wb As Microsoft.Office.Interop.Excel.Workbook
     Dim sheet As Microsoft.Office.Interop.Excel.Worksheet
-    Dim ex As Microsoft.Office.Interop.Excel.Application
+    Dim xlApp As Microsoft.Office.Interop.Excel.Application
 
     Public Sub New()
         InitializeComponent()
@@ -1080,12 +1080,12 @@ Public Class forma
         ' workbook unsaved and quits Excel. After a full run Excel is left open and visible, and
         ' only the references are released.
         pipez = True
-        ex = New Microsoft.Office.Interop.Excel.ApplicationClass()
-        If ex Is Nothing Then
+        xlApp = New Microsoft.Office.Interop.Excel.ApplicationClass()
+        If xlApp Is Nothing Then
             MsgBox("Вероятно у вас на компьютере отсутствует Excel" & Chr(13) & Chr(10) & "Для корректного экспорта необходима версия 2002 или более новая", MsgBoxStyle.OkOnly, "Экспорт невозможен")
             Exit Sub
         End If
-        wb = ex.Workbooks.Add
+        wb = xlApp.Workbooks.Add
         sheet = Nothing
         sheet = wb.Worksheets.Add()
         sheet.Name = "График регистрации"
@@ -1138,8 +1138,8 @@ Public Class forma
         Next i
 
         If Me.BackgroundWorker1.CancellationPending = False Then
-            ex.Range("A:A").ColumnWidth = 11
-            ex.Visible = True
+            xlApp.Range("A:A").ColumnWidth = 11
+            xlApp.Visible = True
             pipez = False
         End If
 
@@ -1165,9 +1165,9 @@ Public Class forma
 
             Me.wb = Nothing
 
-            If pipez = True Then ex.Quit()
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(Me.ex)
-            Me.ex = Nothing
+            If pipez = True Then xlApp.Quit()
+            System.Runtime.InteropServices.Marshal.ReleaseComObject(Me.xlApp)
+            Me.xlApp = Nothing
 
         Catch
         End Try
