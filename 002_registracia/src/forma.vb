@@ -138,9 +138,7 @@ Public Class forma
         Try
             If Me.myConnection.State <> ConnectionState.Open Then Me.myConnection.Open()
 
-            Dim data2 As New OleDbDataAdapter()
-
-            data2 = New OleDbDataAdapter("Select * from data where дата between #" & dataot.Value.Month & "/" & dataot.Value.Day & "/" & dataot.Value.Year & "# and #" & datado.Value.Month & "/" & datado.Value.Day & "/" & datado.Value.Year & "#", Me.myConnection)
+            Dim data2 As New OleDbDataAdapter("Select * from data where дата between #" & dataot.Value.Month & "/" & dataot.Value.Day & "/" & dataot.Value.Year & "# and #" & datado.Value.Month & "/" & datado.Value.Day & "/" & datado.Value.Year & "#", Me.myConnection)
             Dim dt2 As New DataTable
             data2.Fill(dt2)
 
@@ -154,13 +152,12 @@ Public Class forma
             Next
 
             Dim m As Integer
-            m = 1
 
-            ' Only a result of 1 (OK) writes; 2 (Cancel) leaves the database unchanged.
+            ' Only OK writes; Cancel leaves the database unchanged.
             m = Dialog1.ShowDialog(Me)
-            If m = 2 Then
+            If m = Windows.Forms.DialogResult.Cancel Then
 
-            ElseIf m = 1 Then
+            ElseIf m = Windows.Forms.DialogResult.OK Then
                 Dim zp As String
                 ' The state is stored as its position in the sost list, as text. Position 0 is
                 ' stored as an empty string. For example, the third entry is stored as '2'.
@@ -591,8 +588,6 @@ Public Class forma
             Exit Sub
         End If
 
-        Dim nam As String
-        nam = DataGridView1.Item(0, DataGridView1.CurrentCell.RowIndex).Value.ToString
         lblNomer.Text = DataGridView1.Columns(DataGridView1.CurrentCell.ColumnIndex).Name.ToString
 
         lblData.Text = DataGridView1.Item(0, DataGridView1.CurrentCell.RowIndex).Value.ToString
@@ -658,11 +653,10 @@ Public Class forma
         If MouseButtons = Windows.Forms.MouseButtons.Right Then
 
             Me.DataGridView1.Item(e.ColumnIndex, e.RowIndex).Selected = True
-            Dim nam As String
-            nam = DataGridView1.Item(0, e.RowIndex).Value.ToString
+            Dim datatext As String
             shinfo.Label1.Text = DataGridView1.Columns(e.ColumnIndex).Name.ToString
-            nam = DataGridView1.Item(0, e.RowIndex).Value.ToString
-            shinfo.Label2.Text = Mid(nam, 1, 10)
+            datatext = DataGridView1.Item(0, e.RowIndex).Value.ToString
+            shinfo.Label2.Text = Mid(datatext, 1, 10)
 
             Dim spsost As String
             Try
@@ -727,9 +721,7 @@ Public Class forma
         'создаем таблицу в которую входят все строки включаемые в выделенные даты
         Try
 
-            Dim data2 As New OleDbDataAdapter()
-
-            data2 = New OleDbDataAdapter("Select * from data where дата between " & strochka, Me.myConnection)
+            Dim data2 As New OleDbDataAdapter("Select * from data where дата between " & strochka, Me.myConnection)
             Dim dt2 As New DataTable
             data2.Fill(dt2)
 
@@ -744,20 +736,20 @@ Public Class forma
 
 
             Dim m As Integer
-            m = 1
+            m = MsgBoxResult.Ok
 
 
-            ' m stays 1 when no day is filled. MsgBox returns 1 for OK and 2 for Cancel.
+            ' m stays OK when no day is filled.
             If mona = False Then
                 m = MsgBox("Есть занятые дни. Вы уверены?", MsgBoxStyle.OkCancel, "Необходимо ваше подтверждение")
             End If
 
-            If m = 2 Then
+            If m = MsgBoxResult.Cancel Then
 
             Else
                 If Me.myConnection.State <> ConnectionState.Open Then Me.myConnection.Open()
 
-                If m = 1 Then
+                If m = MsgBoxResult.Ok Then
                     Dim zp As String
                     If Dialog2.sost2.SelectedIndex <> 0 Then
                         zp = "`" & DataGridView1.Columns(coli).Name & "`='" & Trim(Dialog2.sost2.SelectedIndex.ToString) & "'"
@@ -833,11 +825,10 @@ Public Class forma
             Me.DataGridView1.Item(Me.DataGridView1.CurrentCell.ColumnIndex, Me.DataGridView1.CurrentCell.RowIndex).Selected = True
             If DataGridView1.CurrentCell.RowIndex = -1 Or DataGridView1.CurrentCell.ColumnIndex = -1 Or DataGridView1.CurrentCell.ColumnIndex = 0 Then Exit Sub
 
-            Dim nam As String
-            nam = DataGridView1.Item(0, DataGridView1.CurrentCell.RowIndex).Value.ToString
+            Dim datatext As String
             shinfo.Label1.Text = DataGridView1.Columns(DataGridView1.CurrentCell.ColumnIndex).Name.ToString
-            nam = DataGridView1.Item(0, DataGridView1.CurrentCell.RowIndex).Value.ToString
-            shinfo.Label2.Text = Mid(nam, 1, 10)
+            datatext = DataGridView1.Item(0, DataGridView1.CurrentCell.RowIndex).Value.ToString
+            shinfo.Label2.Text = Mid(datatext, 1, 10)
 
 
             Dim spsost As String
