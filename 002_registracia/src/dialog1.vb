@@ -30,7 +30,7 @@ Public Class dialog1
         ' Both lists need a selection, or ToString fails.
         lblstatus.Text = "cтатус """ & forma.sost.SelectedItem.ToString & """ для " + forma.nomer.SelectedItem.ToString + "?"
         If forma.mona = False Then
-            lblvnimanie.Text = "Внимание!" + Chr(13) + Chr(10) + " В эти дни имеются записи!" + Chr(13) + Chr(10) + "Продолжить?"
+            lblvnimanie.Text = "Внимание!" + vbCrLf + " В эти дни имеются записи!" + vbCrLf + "Продолжить?"
             lblvnimanie.ForeColor = Color.Red
         Else
             lblvnimanie.Text = " "

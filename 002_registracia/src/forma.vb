@@ -920,9 +920,9 @@ Public Class forma
         Me.FolderOtkr.Description = "Выбираем папку в которой будет создан файл html"
         If Me.FolderOtkr.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
         path = Me.FolderOtkr.SelectedPath
-        If path = CStr(Nothing) Or path = "" Then Exit Sub
+        If path = "" Then Exit Sub
         Try
-            wr = New StreamWriter(path & "\" & Me.tekmes.SelectedItem.ToString & ((" " & Me.god.Value.ToString & ".html")), False, System.Text.Encoding.GetEncoding(65001))
+            wr = New StreamWriter(path & "\" & Me.tekmes.SelectedItem.ToString & " " & Me.god.Value.ToString & ".html", False, System.Text.Encoding.UTF8)
 
             wr.WriteLine("<html>")
             wr.WriteLine("<title>" & "График регистрации за " & Me.tekmes.SelectedItem.ToString & " " & Me.god.Value.ToString & "</title>")
@@ -989,7 +989,7 @@ Public Class forma
 
                     If spsost = "2" Then
                         If Me.tblnam.Rows(i).Item(j).ToString.Trim <> "" And j > 0 Then
-                            wr.WriteLine("<td bgcolor=rgb(" & a3.R.ToString & "," & a3.G.ToString & "," & a3.B.ToString & ")" & " title=" & ((Chr(34)) & Me.tblnam.Rows(i).Item(j).ToString.Trim & (Chr(34))) & ">" & "<p>&nbsp</p>" & "</td>")
+                            wr.WriteLine("<td bgcolor=rgb(" & a3.R.ToString & "," & a3.G.ToString & "," & a3.B.ToString & ")" & " title=" & Chr(34) & Me.tblnam.Rows(i).Item(j).ToString.Trim & Chr(34) & ">" & "<p>&nbsp</p>" & "</td>")
 
                         Else
                             wr.WriteLine("<td bgcolor=rgb(" & a3.R.ToString & "," & a3.G.ToString & "," & a3.B.ToString & ")>" & "<p>&nbsp</p>" & "</td>")
@@ -997,7 +997,7 @@ Public Class forma
 
                     ElseIf spsost = "1" Then
                         If Me.tblnam.Rows(i).Item(j).ToString.Trim <> "" And j > 0 Then
-                            wr.WriteLine("<td bgcolor=rgb(" & a2.R.ToString & "," & a2.G.ToString & "," & a2.B.ToString & ")" & " title=" & ((Chr(34)) & Me.tblnam.Rows(i).Item(j).ToString.Trim & (Chr(34))) & ">" & "<p>&nbsp</p>" & "</td>")
+                            wr.WriteLine("<td bgcolor=rgb(" & a2.R.ToString & "," & a2.G.ToString & "," & a2.B.ToString & ")" & " title=" & Chr(34) & Me.tblnam.Rows(i).Item(j).ToString.Trim & Chr(34) & ">" & "<p>&nbsp</p>" & "</td>")
 
                         Else
                             wr.WriteLine("<td bgcolor=rgb(" & a2.R.ToString & "," & a2.G.ToString & "," & a2.B.ToString & ")>" & "<p>&nbsp</p>" & "</td>")
@@ -1006,7 +1006,7 @@ Public Class forma
 
                     ElseIf spsost = "3" Then
                         If Me.tblnam.Rows(i).Item(j).ToString.Trim <> "" And j > 0 Then
-                            wr.WriteLine("<td bgcolor=rgb(" & a4.R.ToString & "," & a4.G.ToString & "," & a4.B.ToString & ")" & " title=" & ((Chr(34)) & Me.tblnam.Rows(i).Item(j).ToString.Trim & (Chr(34))) & ">" & "<p>&nbsp</p>" & "</td>")
+                            wr.WriteLine("<td bgcolor=rgb(" & a4.R.ToString & "," & a4.G.ToString & "," & a4.B.ToString & ")" & " title=" & Chr(34) & Me.tblnam.Rows(i).Item(j).ToString.Trim & Chr(34) & ">" & "<p>&nbsp</p>" & "</td>")
 
                         Else
                             wr.WriteLine("<td bgcolor=rgb(" & a4.R.ToString & "," & a4.G.ToString & "," & a4.B.ToString & ")>" & "<p>&nbsp</p>" & "</td>")
@@ -1015,7 +1015,7 @@ Public Class forma
 
                     Else
                         If Me.tblnam.Rows(i).Item(j).ToString.Trim <> "" And j > 0 Then
-                            wr.WriteLine("<td bgcolor=rgb(" & a1.R.ToString & "," & a1.G.ToString & "," & a1.B.ToString & ")" & " title=" & ((Chr(34)) & Me.tblnam.Rows(i).Item(j).ToString.Trim & (Chr(34))) & ">" & "<p>&nbsp</p>" & "</td>")
+                            wr.WriteLine("<td bgcolor=rgb(" & a1.R.ToString & "," & a1.G.ToString & "," & a1.B.ToString & ")" & " title=" & Chr(34) & Me.tblnam.Rows(i).Item(j).ToString.Trim & Chr(34) & ">" & "<p>&nbsp</p>" & "</td>")
 
                         Else
                             wr.WriteLine("<td bgcolor=rgb(" & a1.R.ToString & "," & a1.G.ToString & "," & a1.B.ToString & ")>" & "<p>&nbsp</p>" & "</td>")
@@ -1073,7 +1073,7 @@ Public Class forma
         pipez = True
         xlApp = New Microsoft.Office.Interop.Excel.ApplicationClass()
         If xlApp Is Nothing Then
-            MsgBox("Вероятно у вас на компьютере отсутствует Excel" & Chr(13) & Chr(10) & "Для корректного экспорта необходима версия 2002 или более новая", MsgBoxStyle.OkOnly, "Экспорт невозможен")
+            MsgBox("Вероятно у вас на компьютере отсутствует Excel" & vbCrLf & "Для корректного экспорта необходима версия 2002 или более новая", MsgBoxStyle.OkOnly, "Экспорт невозможен")
             Exit Sub
         End If
         wb = xlApp.Workbooks.Add

@@ -153,7 +153,7 @@ Public Class nastroi
         ' Statuses 1 to 3 must keep a name; an empty box leaves the row unchanged and reloads the
         ' statuses.
         If txtsost1.Text = "" Then
-            MsgBox("Состоянию обязательно должно быть присвоено название." & Chr(13) & Chr(10) & "Его вы можете переименовать, а вот" & Chr(13) & Chr(10) & "удалить вы можете только четвертое состояние", MsgBoxStyle.Information, "Внимание")
+            MsgBox("Состоянию обязательно должно быть присвоено название." & vbCrLf & "Его вы можете переименовать, а вот" & vbCrLf & "удалить вы можете только четвертое состояние", MsgBoxStyle.Information, "Внимание")
             forma.zagruzsost()
             Exit Sub
         End If
@@ -176,7 +176,7 @@ Public Class nastroi
     End Sub
     Private Sub btnsost2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsost2.Click
         If txtsost2.Text = "" Then
-            MsgBox("Состоянию обязательно должно быть присвоено название." & Chr(13) & Chr(10) & "Его вы можете переименовать, а вот" & Chr(13) & Chr(10) & "удалить вы можете только четвертое состояние", MsgBoxStyle.Information, "Внимание")
+            MsgBox("Состоянию обязательно должно быть присвоено название." & vbCrLf & "Его вы можете переименовать, а вот" & vbCrLf & "удалить вы можете только четвертое состояние", MsgBoxStyle.Information, "Внимание")
             forma.zagruzsost()
             Exit Sub
         End If
@@ -198,7 +198,7 @@ Public Class nastroi
     End Sub
     Private Sub btnsost3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsost3.Click
         If txtsost3.Text = "" Then
-            MsgBox("Состоянию обязательно должно быть присвоено название." & Chr(13) & Chr(10) & "Его вы можете переименовать, а вот" & Chr(13) & Chr(10) & "удалить вы можете только четвертое состояние", MsgBoxStyle.Information, "Внимание")
+            MsgBox("Состоянию обязательно должно быть присвоено название." & vbCrLf & "Его вы можете переименовать, а вот" & vbCrLf & "удалить вы можете только четвертое состояние", MsgBoxStyle.Information, "Внимание")
             forma.zagruzsost()
             Exit Sub
         End If
