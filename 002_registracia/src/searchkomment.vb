@@ -11,9 +11,6 @@ Public Class searchkomment
     Dim der As OleDbDataReader
     Public myConn As OleDbConnection
     Dim connString As String
-    Dim tt1 As String
-    Dim tt2 As String
-    Dim tt3 As String
     Dim mesyaz As Integer
     Dim Comm2 As OleDbCommand
 
@@ -28,10 +25,10 @@ Public Class searchkomment
         'however, the Listview is not so enabled.  We can use Reflection to gain
         'access the protected 'DoubleBuffered' property of the control.
 
-        Dim dgvType As Type = lvw.[GetType]()
+        Dim lvwType As Type = lvw.[GetType]()
         ' DoubleBuffered is protected on ListView, so it can only be reached through reflection
         ' here.
-        Dim pi As System.Reflection.PropertyInfo = dgvType.GetProperty( _
+        Dim pi As System.Reflection.PropertyInfo = lvwType.GetProperty( _
         "DoubleBuffered", System.Reflection.BindingFlags.Instance Or _
         System.Reflection.BindingFlags.NonPublic)
         pi.SetValue(lvw, True, Nothing)
@@ -143,13 +140,10 @@ Public Class searchkomment
                             ' With an empty search text, InStr returns 1 for every non-empty
                             ' field, so every filled cell is listed.
                             If InStr(der.Item(i).ToString.Trim, iskomoe) > 0 Then
-                                tt1 = Mid(der.Item(0).ToString, 1, 10)
-                                tt2 = der.GetName(i).ToString
-                                tt3 = der.Item(i).ToString
                                 ' One entry is reported per matching column, so a row can appear
                                 ' several times; the items are added on the UI thread in
                                 ' bw_ProgressChanged.
-                                bw.ReportProgress(1, New String() {tt1, tt2, tt3})
+                                bw.ReportProgress(1, New String() {Mid(der.Item(0).ToString, 1, 10), der.GetName(i), der.Item(i).ToString})
                             End If
                         Next
                     End If
