@@ -1,7 +1,4 @@
-Imports System.Data.SqlClient
-Imports System.Data
 Imports System.Data.OleDb
-Imports Microsoft.Office.Interop
 
 ''' <summary>
 ''' Searches the fio table of the database for the year chosen in forma, one month at a time on a

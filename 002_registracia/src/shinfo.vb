@@ -1,8 +1,3 @@
-Imports System.Data.SqlClient
-Imports System.Data.OleDb
-Imports Microsoft.Office.Interop
-
-
 ''' <summary>
 ''' Info box that closes on any click, on any key except Space, or when it loses focus.
 ''' </summary>
