@@ -94,8 +94,8 @@ Public Class StartForm
         If con.State <> ConnectionState.Closed Then con.Close()
 
         ' Share Exclusive is required here because the password change below runs on this
-        ' connection. If another user holds the file, the open fails, and the code at 128 reports
-        ' that case.
+        ' connection. If another user holds the file, the open fails, and the -2147467259 branch
+        ' below reports that case.
         Dim strConnect As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & pthbd & ";Mode=Share Exclusive;Jet OLEDB:Database Locking Mode=0"
         Try
             If con.State = ConnectionState.Closed Then
@@ -382,9 +382,9 @@ Public Class StartForm
     ''' Mid is 1-based, so for "a.mdb" (length 5) it reads from position 2 for 4 characters, which
     ''' gives ".mdb".
     ''' </summary>
-    Function chkfl(ByVal pa2 As String) As Boolean
-        Dim fil As New IO.FileInfo(pa2)
-        If fil.Exists And Mid(pa2, pa2.Length - 3, 4).ToUpper = ".MDB" Then
+    Function chkfl(ByVal pathbd As String) As Boolean
+        Dim fil As New IO.FileInfo(pathbd)
+        If fil.Exists And Mid(pathbd, pathbd.Length - 3, 4).ToUpper = ".MDB" Then
             Return True
         Else
             Return False
