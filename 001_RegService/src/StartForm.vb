@@ -48,7 +48,7 @@ Public Class StartForm
             catNewDB = New ADOX.Catalog
             ' Create writes an empty Jet file. The tables are added later by the worker with
             ' argument 1. If Create fails, the buttons come back and the worker is not started.
-            catNewDB.Create("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & svFileDialog.FileName.ToString)
+            catNewDB.Create("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & svFileDialog.FileName)
             catNewDB = Nothing
 
         Catch ex As Exception
@@ -114,7 +114,7 @@ Public Class StartForm
                 If frmenter.ShowDialog = Windows.Forms.DialogResult.Cancel Then
                     Exit Sub
                 End If
-                OldPassword = frmenter.txtenter.Text.ToString
+                OldPassword = frmenter.txtenter.Text
 
                 ' The builder adds the password key to the existing string, keeping Data Source
                 ' and Mode as they were.
@@ -165,7 +165,7 @@ Public Class StartForm
         frmenter.txtenter.PasswordChar = "*"
         ' Cancelling here closes the connection without changing the password.
         If frmenter.ShowDialog = Windows.Forms.DialogResult.Cancel Then con.Close() : con.Dispose() : Exit Sub
-        NewPassword = frmenter.txtenter.Text.ToString
+        NewPassword = frmenter.txtenter.Text
 
         Dim comm As New OleDb.OleDbCommand
         comm.Connection = con
@@ -217,7 +217,7 @@ Public Class StartForm
                     If frmenter.ShowDialog = Windows.Forms.DialogResult.Cancel Then
                         Exit Sub
                     End If
-                    Dim sPass As String = frmenter.txtenter.Text.ToString
+                    Dim sPass As String = frmenter.txtenter.Text
 
                     Dim csb As New OleDb.OleDbConnectionStringBuilder(strConnect)
                     csb("Jet OLEDB:Database Password") = sPass

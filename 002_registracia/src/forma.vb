@@ -164,7 +164,7 @@ Public Class forma
                 ' CellFormatting and the detail views map "", "1", "2" and "3" back to colours and
                 ' names.
                 If sost.SelectedIndex <> 0 Then
-                    zp = "`" & DataGridView1.Columns(nomer.SelectedIndex + 1).Name & "`='" & Trim(sost.SelectedIndex.ToString) & "'"
+                    zp = "`" & DataGridView1.Columns(nomer.SelectedIndex + 1).Name & "`='" & sost.SelectedIndex.ToString & "'"
                 Else
                     zp = "`" & DataGridView1.Columns(nomer.SelectedIndex + 1).Name & "`=''"
                 End If
@@ -224,7 +224,7 @@ Public Class forma
 
 
         Catch ex As Exception
-            MsgBox(Err.Description.ToString)
+            MsgBox(Err.Description)
         End Try
 
         ' The connection is closed on every path, then obnovit reloads the month.
@@ -295,7 +295,7 @@ Public Class forma
     ''' </summary>
     Private Sub DataGridView1_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles DataGridView1.CellFormatting
         If ((Not e.Value Is Nothing) And (Not e.Value Is DBNull.Value)) Then
-            If DataGridView1.Columns(e.ColumnIndex).Name.ToString <> "дата" Then
+            If DataGridView1.Columns(e.ColumnIndex).Name <> "дата" Then
                 Dim cte As String = Trim(e.Value.ToString)
 
                 If cte = "1" Then
@@ -419,7 +419,7 @@ Public Class forma
                 frmenter.lblenter.Text = "Введите пароль"
                 frmenter.txtenter.PasswordChar = "*"c
                 If frmenter.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
-                par = frmenter.txtenter.Text.ToString
+                par = frmenter.txtenter.Text
                 ConnectionStr = ConnectionStr & ";Jet OLEDB:Database Password=" & par & ";"
                 Try
                     ' ConnectionString can be changed only while the connection is closed.
@@ -588,7 +588,7 @@ Public Class forma
             Exit Sub
         End If
 
-        lblNomer.Text = DataGridView1.Columns(DataGridView1.CurrentCell.ColumnIndex).Name.ToString
+        lblNomer.Text = DataGridView1.Columns(DataGridView1.CurrentCell.ColumnIndex).Name
 
         lblData.Text = DataGridView1.Item(0, DataGridView1.CurrentCell.RowIndex).Value.ToString
         ' Keeps the first 10 characters of the date text. For example, "15.03.2015 0:00:00"
@@ -603,15 +603,15 @@ Public Class forma
 
         ' An empty cell, including DBNull, shows the first state name.
         If spsost = "" Then
-            lblsost.Text = nastroi.txtsost1.Text.ToString
+            lblsost.Text = nastroi.txtsost1.Text
 
         ElseIf spsost = "1" Then
-            lblsost.Text = nastroi.txtsost2.Text.ToString
+            lblsost.Text = nastroi.txtsost2.Text
 
         ElseIf spsost = "2" Then
-            lblsost.Text = nastroi.txtsost3.Text.ToString
+            lblsost.Text = nastroi.txtsost3.Text
         ElseIf spsost = "3" Then
-            lblsost.Text = nastroi.txtsost4.Text.ToString
+            lblsost.Text = nastroi.txtsost4.Text
         Else
             lblsost.Text = ""
 
@@ -654,7 +654,7 @@ Public Class forma
 
             Me.DataGridView1.Item(e.ColumnIndex, e.RowIndex).Selected = True
             Dim datatext As String
-            shinfo.Label1.Text = DataGridView1.Columns(e.ColumnIndex).Name.ToString
+            shinfo.Label1.Text = DataGridView1.Columns(e.ColumnIndex).Name
             datatext = DataGridView1.Item(0, e.RowIndex).Value.ToString
             shinfo.Label2.Text = Mid(datatext, 1, 10)
 
@@ -663,19 +663,19 @@ Public Class forma
                 spsost = DataGridView1.Item(e.ColumnIndex, e.RowIndex).Value.ToString
                 If spsost = "" Then
                     shinfo.Label5.BackColor = Me.a1
-                    shinfo.Label3.Text = nastroi.txtsost1.Text.ToString
+                    shinfo.Label3.Text = nastroi.txtsost1.Text
                 ElseIf spsost = "1" Then
                     shinfo.Label5.BackColor = Me.a2
-                    shinfo.Label3.Text = nastroi.txtsost2.Text.ToString
+                    shinfo.Label3.Text = nastroi.txtsost2.Text
                 ElseIf spsost = "2" Then
                     shinfo.Label5.BackColor = Me.a3
-                    shinfo.Label3.Text = nastroi.txtsost3.Text.ToString
+                    shinfo.Label3.Text = nastroi.txtsost3.Text
                 ElseIf spsost = "3" Then
                     shinfo.Label5.BackColor = Me.a4
-                    shinfo.Label3.Text = nastroi.txtsost4.Text.ToString
+                    shinfo.Label3.Text = nastroi.txtsost4.Text
                 Else
                     shinfo.Label5.BackColor = Me.a1
-                    shinfo.Label3.Text = nastroi.txtsost1.Text.ToString
+                    shinfo.Label3.Text = nastroi.txtsost1.Text
                 End If
 
 
@@ -704,7 +704,7 @@ Public Class forma
         If chkflexst(opfile.FileName) = False Then Exit Sub
         Dim datana As DateTime = CDate(Me.DataGridView1.Item(0, rowi).Value)
         Dialog2.koldnei.Text = "c " & datana.Day.ToString & "." & datana.Month.ToString & "." & datana.Year.ToString
-        Dialog2.ustanovit.Text = "Установить для " & Me.DataGridView1.Columns(coli).Name.ToString
+        Dialog2.ustanovit.Text = "Установить для " & Me.DataGridView1.Columns(coli).Name
         If Dialog2.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
 
         If Dialog2.sost2.SelectedIndex = -1 Then Exit Sub
@@ -752,7 +752,7 @@ Public Class forma
                 If m = MsgBoxResult.Ok Then
                     Dim zp As String
                     If Dialog2.sost2.SelectedIndex <> 0 Then
-                        zp = "`" & DataGridView1.Columns(coli).Name & "`='" & Trim(Dialog2.sost2.SelectedIndex.ToString) & "'"
+                        zp = "`" & DataGridView1.Columns(coli).Name & "`='" & Dialog2.sost2.SelectedIndex.ToString & "'"
                     Else
                         zp = "`" & DataGridView1.Columns(coli).Name & "`=''"
                     End If
@@ -786,7 +786,7 @@ Public Class forma
 
                     If Dialog2.sost2.SelectedIndex <> 0 Then
                         zp = "`" & DataGridView1.Columns(coli).Name & "`=?"
-                        com.Parameters.AddWithValue("@komment", Dialog2.txtkomment.Text.ToString)
+                        com.Parameters.AddWithValue("@komment", Dialog2.txtkomment.Text)
                     Else
                         zp = "`" & DataGridView1.Columns(coli).Name & "`=''"
                     End If
@@ -805,7 +805,7 @@ Public Class forma
 
 
         Catch ex As Exception
-            MsgBox(Err.Description.ToString)
+            MsgBox(Err.Description)
         End Try
 
         If Me.myConnection.State <> ConnectionState.Closed Then Me.myConnection.Close()
@@ -826,7 +826,7 @@ Public Class forma
             If DataGridView1.CurrentCell.RowIndex = -1 Or DataGridView1.CurrentCell.ColumnIndex = -1 Or DataGridView1.CurrentCell.ColumnIndex = 0 Then Exit Sub
 
             Dim datatext As String
-            shinfo.Label1.Text = DataGridView1.Columns(DataGridView1.CurrentCell.ColumnIndex).Name.ToString
+            shinfo.Label1.Text = DataGridView1.Columns(DataGridView1.CurrentCell.ColumnIndex).Name
             datatext = DataGridView1.Item(0, DataGridView1.CurrentCell.RowIndex).Value.ToString
             shinfo.Label2.Text = Mid(datatext, 1, 10)
 
@@ -836,19 +836,19 @@ Public Class forma
                 spsost = DataGridView1.Item(DataGridView1.CurrentCell.ColumnIndex, DataGridView1.CurrentCell.RowIndex).Value.ToString
                 If spsost = "" Then
                     shinfo.Label5.BackColor = Me.a1
-                    shinfo.Label3.Text = nastroi.txtsost1.Text.ToString
+                    shinfo.Label3.Text = nastroi.txtsost1.Text
                 ElseIf spsost = "1" Then
                     shinfo.Label5.BackColor = Me.a2
-                    shinfo.Label3.Text = nastroi.txtsost2.Text.ToString
+                    shinfo.Label3.Text = nastroi.txtsost2.Text
                 ElseIf spsost = "2" Then
                     shinfo.Label5.BackColor = Me.a3
-                    shinfo.Label3.Text = nastroi.txtsost3.Text.ToString
+                    shinfo.Label3.Text = nastroi.txtsost3.Text
                 ElseIf spsost = "3" Then
                     shinfo.Label5.BackColor = Me.a4
-                    shinfo.Label3.Text = nastroi.txtsost4.Text.ToString
+                    shinfo.Label3.Text = nastroi.txtsost4.Text
                 Else
                     shinfo.Label5.BackColor = Me.a1
-                    shinfo.Label3.Text = nastroi.txtsost1.Text.ToString
+                    shinfo.Label3.Text = nastroi.txtsost1.Text
                 End If
                 shinfo.Label4.Text = tblnam.Rows(DataGridView1.CurrentCell.RowIndex).Item(DataGridView1.CurrentCell.ColumnIndex).ToString.Trim
             Catch ex As Exception
@@ -964,10 +964,10 @@ Public Class forma
             For ie As Integer = 0 To Me.DataGridView1.ColumnCount - 1
 
                 If ie = 0 Then
-                    wr.WriteLine("<td bgcolor=white class=dta align=center>" & "<p class=columnname>" & Me.DataGridView1.Columns(ie).Name.ToString & "</p>" & "</td>")
+                    wr.WriteLine("<td bgcolor=white class=dta align=center>" & "<p class=columnname>" & Me.DataGridView1.Columns(ie).Name & "</p>" & "</td>")
 
                 Else
-                    wr.WriteLine("<td bgcolor=white align=center>" & "<p class=columnname>" & Me.DataGridView1.Columns(ie).Name.ToString & "</p>" & "</td>")
+                    wr.WriteLine("<td bgcolor=white align=center>" & "<p class=columnname>" & Me.DataGridView1.Columns(ie).Name & "</p>" & "</td>")
 
 
                 End If
@@ -1083,7 +1083,7 @@ Public Class forma
         sheet.Range(sheet.Cells(1, 1), sheet.Cells(1, 1)).Value = textvexcel
 
         For i = 0 To Me.DataGridView1.ColumnCount - 1
-            sheet.Range(sheet.Cells(2, i + 1), sheet.Cells(2, i + 1)).Value = Me.DataGridView1.Columns(i).Name.ToString
+            sheet.Range(sheet.Cells(2, i + 1), sheet.Cells(2, i + 1)).Value = Me.DataGridView1.Columns(i).Name
         Next
 
         For i = 0 To Me.DataGridView1.RowCount - 1

@@ -17,7 +17,7 @@ Public Class nastroi
         ' Column 0 is skipped, so list entry i names grid column i + 1; the delete handler relies
         ' on this offset.
         For i As Integer = 1 To forma.DataGridView1.Columns.Count - 1
-            ListColumns.Items.Add(forma.DataGridView1.Columns(i).Name.ToString)
+            ListColumns.Items.Add(forma.DataGridView1.Columns(i).Name)
         Next
 
         'при открытии формы
@@ -62,7 +62,7 @@ Public Class nastroi
         frmenter.txtenter.PasswordChar = ""
         If frmenter.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
 
-        Dim d As String = frmenter.txtenter.Text.ToString
+        Dim d As String = frmenter.txtenter.Text
         If Trim(d) = "" Then
             Exit Sub
         End If
@@ -165,7 +165,7 @@ Public Class nastroi
             myCommand.Connection = forma.myConnection
             ' OLE DB binds the ? placeholder by position, so the parameter name is not used.
             myCommand.CommandText = "UPDATE status SET статус=? where код=1"
-            myCommand.Parameters.AddWithValue("@статус", txtsost1.Text.ToString)
+            myCommand.Parameters.AddWithValue("@статус", txtsost1.Text)
             myCommand.ExecuteNonQuery()
         Catch
             MsgBox("Название состояния не было сохранено", MsgBoxStyle.Information, "Внимание!")
@@ -187,7 +187,7 @@ Public Class nastroi
             Dim myCommand As New OleDbCommand
             myCommand.Connection = forma.myConnection
             myCommand.CommandText = "UPDATE status SET статус=? where код=2"
-            myCommand.Parameters.AddWithValue("@статус", txtsost2.Text.ToString)
+            myCommand.Parameters.AddWithValue("@статус", txtsost2.Text)
             myCommand.ExecuteNonQuery()
         Catch
             MsgBox("Название состояния не было сохранено", MsgBoxStyle.Information, "Внимание!")
@@ -209,7 +209,7 @@ Public Class nastroi
             Dim myCommand As New OleDbCommand
             myCommand.Connection = forma.myConnection
             myCommand.CommandText = "UPDATE status SET статус=? where код=3"
-            myCommand.Parameters.AddWithValue("@статус", txtsost3.Text.ToString)
+            myCommand.Parameters.AddWithValue("@статус", txtsost3.Text)
             myCommand.ExecuteNonQuery()
         Catch
             MsgBox("Название состояния не было сохранено", MsgBoxStyle.Information, "Внимание!")
@@ -229,7 +229,7 @@ Public Class nastroi
             Dim myCommand As New OleDbCommand
             myCommand.Connection = forma.myConnection
             myCommand.CommandText = "UPDATE status SET статус=? where код=4"
-            myCommand.Parameters.AddWithValue("@статус", txtsost4.Text.ToString)
+            myCommand.Parameters.AddWithValue("@статус", txtsost4.Text)
             myCommand.ExecuteNonQuery()
         Catch
             MsgBox("Название состояния не было сохранено", MsgBoxStyle.Information, "Внимание!")
