@@ -309,41 +309,41 @@ Public Class summa
 
         ' Returns before any division by maxhght, which is zero when the year has no requests.
         If maxhght = 0 Then Exit Sub
-        Dim Bimap As New Bitmap(486, 240)
-        Dim gra As Graphics = Graphics.FromImage(Bimap)
-        Dim hhh As Integer
+        Dim bmp As New Bitmap(486, 240)
+        Dim gra As Graphics = Graphics.FromImage(bmp)
+        Dim prevhght As Integer
         Dim pen1 As New Pen(forma.a2, 3)
         Dim pen2 As New Pen(forma.a3, 3)
         Dim pen3 As New Pen(forma.a4, 3)
         'рисуем по всем Seri
         If vidno1 And opis1.Text <> "" Then
-            hhh = 240
+            prevhght = 240
             For i As Integer = 1 To 12
                 ' Point i sits at x = 44*(i-1), from 0 to 484 across the 486-pixel image. Heights
                 ' use integer division against the shared maximum: with maxhght 10 and a count of
-                ' 3, y = 240 - 720\10 = 168. The first month only seeds hhh, so no line is drawn
-                ' into it from the baseline.
-                If i <> 1 Then gra.DrawLine(pen1, 44 * i - 88, hhh, 44 * i - 44, 240 - (240 * gra1(i - 1) \ (maxhght)))
-                hhh = 240 - (240 * gra1(i - 1) \ (maxhght))
+                ' 3, y = 240 - 720\10 = 168. The first month only seeds prevhght, so no line is
+                ' drawn into it from the baseline.
+                If i <> 1 Then gra.DrawLine(pen1, 44 * i - 88, prevhght, 44 * i - 44, 240 - (240 * gra1(i - 1) \ maxhght))
+                prevhght = 240 - (240 * gra1(i - 1) \ maxhght)
             Next
         End If
         If vidno2 And opis2.Text <> "" Then
-            hhh = 240
+            prevhght = 240
             For i As Integer = 1 To 12
-                If i <> 1 Then gra.DrawLine(pen2, 44 * i - 88, hhh, 44 * i - 44, 240 - (240 * gra2(i - 1) \ (maxhght)))
-                hhh = 240 - (240 * gra2(i - 1) \ (maxhght))
+                If i <> 1 Then gra.DrawLine(pen2, 44 * i - 88, prevhght, 44 * i - 44, 240 - (240 * gra2(i - 1) \ maxhght))
+                prevhght = 240 - (240 * gra2(i - 1) \ maxhght)
             Next
         End If
         If vidno3 And opis3.Text <> "" Then
-            hhh = 240
+            prevhght = 240
             For i As Integer = 1 To 12
-                If i <> 1 Then gra.DrawLine(pen3, 44 * i - 88, hhh, 44 * i - 44, 240 - (240 * gra3(i - 1) \ (maxhght)))
-                hhh = 240 - (240 * gra3(i - 1) \ (maxhght))
+                If i <> 1 Then gra.DrawLine(pen3, 44 * i - 88, prevhght, 44 * i - 44, 240 - (240 * gra3(i - 1) \ maxhght))
+                prevhght = 240 - (240 * gra3(i - 1) \ maxhght)
             Next
         End If
         gra.Dispose()
         If grafik.Image IsNot Nothing Then grafik.Image.Dispose()
-        grafik.Image = Bimap
+        grafik.Image = bmp
         maxlbl.Text = maxhght.ToString
         pen1.Dispose()
         pen2.Dispose()
