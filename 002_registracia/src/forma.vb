@@ -154,7 +154,7 @@ Public Class forma
             Dim m As Integer
 
             ' Only OK writes; Cancel leaves the database unchanged.
-            m = Dialog1.ShowDialog(Me)
+            m = dialog1.ShowDialog(Me)
             If m = Windows.Forms.DialogResult.Cancel Then
 
             ElseIf m = Windows.Forms.DialogResult.OK Then
