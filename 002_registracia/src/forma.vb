@@ -80,10 +80,10 @@ Public Class forma
             Me.nomer.Items.Clear()
             ' nomer lists every column except column 0 (the date), so nomer index k refers to grid
             ' column k+1. zapis relies on this.
-            For Each row As Object In DataGridView1.Columns
+            For Each col As Object In DataGridView1.Columns
 
-                If row.Index > 0 Then
-                    Me.nomer.Items.Add(row.Name.ToString())
+                If col.Index > 0 Then
+                    Me.nomer.Items.Add(col.Name.ToString())
                 End If
 
             Next
