@@ -7,7 +7,6 @@ Public Class StartFormTests
         Return Ui.Values(path, sql)(0)
     End Function
 
-    ' R1
     <Fact>
     Public Sub CreatesTheFileWithTheCurrentYearAndTheFourStates()
         Ui.Run(Sub(ui)
@@ -46,7 +45,6 @@ Public Class StartFormTests
                End Sub)
     End Sub
 
-    ' R2
     <Fact>
     Public Sub AddsTheChosenYear()
         Ui.Run(Sub(ui)
@@ -87,7 +85,6 @@ Public Class StartFormTests
                End Sub)
     End Sub
 
-    ' R3
     <Fact>
     Public Sub SetsChangesAndRemovesThePassword()
         Ui.Run(Sub(ui)

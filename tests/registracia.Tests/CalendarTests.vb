@@ -73,7 +73,6 @@ Public Class CalendarTests
         ui.Seen.Clear()
     End Sub
 
-    ' G1
     <Fact>
     Public Sub OpensTheLastFileAskingForItsPassword()
         Ui.Run(Sub(ui)
@@ -121,7 +120,6 @@ Public Class CalendarTests
                End Sub)
     End Sub
 
-    ' G2
     <Fact>
     Public Sub BrowsesMonthsAndShowsTheCurrentCell()
         Ui.Run(Sub(ui)
@@ -150,7 +148,6 @@ Public Class CalendarTests
                End Sub)
     End Sub
 
-    ' G3
     <Fact>
     Public Sub SetsAStateOverARangeFromThePanel()
         Ui.Run(Sub(ui)
@@ -213,7 +210,6 @@ Public Class CalendarTests
                End Sub)
     End Sub
 
-    ' G4
     <Fact>
     Public Sub SetsAStateFromTheGrid()
         Ui.Run(Sub(ui)
@@ -244,7 +240,6 @@ Public Class CalendarTests
                End Sub)
     End Sub
 
-    ' G5
     <Fact>
     Public Sub ShowsTheCellInformation()
         Ui.Run(Sub(ui)
@@ -260,7 +255,6 @@ Public Class CalendarTests
                End Sub)
     End Sub
 
-    ' G6
     <Fact>
     Public Sub ExportsTheMonthToExcel()
         Ui.Run(Sub(ui)
@@ -292,7 +286,6 @@ Public Class CalendarTests
                End Sub)
     End Sub
 
-    ' G7
     <Fact>
     Public Sub ExportsTheMonthToHtml()
         Ui.Run(Sub(ui)
@@ -311,7 +304,6 @@ Public Class CalendarTests
                End Sub)
     End Sub
 
-    ' G8
     <Fact>
     Public Sub ChartsTheYearAndSavesTheChart()
         Ui.Run(Sub(ui)
@@ -341,7 +333,6 @@ Public Class CalendarTests
                End Sub)
     End Sub
 
-    ' G9
     <Fact>
     Public Sub SearchesTheYearsComments()
         Ui.Run(Sub(ui)
@@ -374,7 +365,6 @@ Public Class CalendarTests
                End Sub)
     End Sub
 
-    ' G10
     <Fact>
     Public Sub AddsAndDeletesObjects()
         Ui.Run(Sub(ui)
@@ -414,7 +404,6 @@ Public Class CalendarTests
                End Sub)
     End Sub
 
-    ' G11
     <Fact>
     Public Sub RenamesStatesButKeepsTheFirstThreeNamed()
         Ui.Run(Sub(ui)
@@ -452,7 +441,6 @@ Public Class CalendarTests
                End Sub)
     End Sub
 
-    ' G12
     <Fact>
     Public Sub KeepsColoursAndSizesInSettings()
         Ui.Run(Sub(ui)
@@ -485,7 +473,7 @@ Public Class CalendarTests
                End Sub)
     End Sub
 
-    ' G13: where no desktop runs, xdg-open hands the address to the program named by $BROWSER.
+    ' Where no desktop runs, xdg-open hands the address to the program named by $BROWSER.
     <Fact>
     Public Sub OpensTheVendorsSiteAndGoesOn()
         Ui.Run(Sub(ui)
